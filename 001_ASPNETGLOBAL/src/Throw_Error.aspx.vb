@@ -1,0 +1,27 @@
+Public Class Throw_Error
+    Inherits System.Web.UI.Page
+
+#Region " Web Form Designer Generated Code "
+
+    'This call is required by the Web Form Designer.
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+
+    End Sub
+    Protected WithEvents cmd_Raise_Error As System.Web.UI.WebControls.Button
+
+    'NOTE: The following procedure is required by the Web Form Designer
+    'It can be modified using the Web Form Designer.  
+    'Do not modify it using the code editor.
+    Private Sub Page_Init(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Init
+        'CODEGEN: This method call is required by the Web Form Designer
+        'Do not modify it using the code editor.
+        InitializeComponent()
+    End Sub
+
+#End Region
+
+    Private Sub cmd_Raise_Error_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_Raise_Error.Click
+        Throw New Exception("Please run a Level 5 Diagnostic")
+    End Sub
+
+End Class
