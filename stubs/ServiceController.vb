@@ -1,0 +1,74 @@
+' Stand-in for System.ServiceProcess.ServiceController, the Windows Service Control Manager's client, which
+' this machine lacks (Mono's throws NotImplementedException). Compiled into 003_OptMonitor. It keeps each
+' service's state by name for the life of the process; a service not touched yet counts as running.
+Namespace Global.System.ServiceProcess
+
+    Public Enum ServiceControllerStatus
+        Stopped = 1
+        StartPending = 2
+        StopPending = 3
+        Running = 4
+        ContinuePending = 5
+        PausePending = 6
+        Paused = 7
+    End Enum
+
+    Public Class TimeoutException
+        Inherits SystemException
+
+        Public Sub New(ByVal message As String)
+            MyBase.New(message)
+        End Sub
+    End Class
+
+    Public Class ServiceController
+
+        Private Shared ReadOnly States As New Collections.Generic.Dictionary(Of String, ServiceControllerStatus)(StringComparer.OrdinalIgnoreCase)
+        Private ReadOnly Name As String
+
+        Public Sub New(ByVal name As String)
+            Me.Name = name
+        End Sub
+
+        Public ReadOnly Property DisplayName() As String
+            Get
+                Return Name
+            End Get
+        End Property
+
+        Public ReadOnly Property Status() As ServiceControllerStatus
+            Get
+                SyncLock States
+                    If States.ContainsKey(Name) Then Return States(Name)
+                End SyncLock
+                Return ServiceControllerStatus.Running
+            End Get
+        End Property
+
+        Public Sub Start()
+            SetStatus(ServiceControllerStatus.Running)
+        End Sub
+
+        Public Sub [Stop]()
+            SetStatus(ServiceControllerStatus.Stopped)
+        End Sub
+
+        Private Sub SetStatus(ByVal status As ServiceControllerStatus)
+            SyncLock States
+                States(Name) = status
+            End SyncLock
+        End Sub
+
+        Public Sub WaitForStatus(ByVal desiredStatus As ServiceControllerStatus, ByVal timeout As TimeSpan)
+            Dim deadline As DateTime = DateTime.Now.Add(timeout)
+            Do Until Status = desiredStatus
+                If DateTime.Now >= deadline Then
+                    Throw New TimeoutException("The service " & Name & " did not reach " & desiredStatus.ToString() & " in time.")
+                End If
+                Threading.Thread.Sleep(100)
+            Loop
+        End Sub
+
+    End Class
+
+End Namespace
