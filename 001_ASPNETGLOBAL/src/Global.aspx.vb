@@ -49,7 +49,7 @@ Public Class [Global]
 
         PageRequested = PageRequested.ToLower()
 
-        If PageRequested <> "homepage.aspx" Then
+        If PageRequested <> "homepage.aspx" AndAlso Not File.Exists(Request.PhysicalPath) Then
             Response.Redirect("homepage.aspx?PageRequested=" & PageRequested)
         End If
     End Sub

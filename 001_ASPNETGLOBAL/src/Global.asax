@@ -1,0 +1,1 @@
+<%@ Application Codebehind="Global.aspx.vb" Inherits="ASP_NET_GLOBAL.Global" %>
