@@ -6,6 +6,7 @@ Public Class GetCounters
     Protected WithEvents dg_perfmon As System.Web.UI.WebControls.DataGrid
     Protected WithEvents myspan As System.Web.UI.HtmlControls.HtmlGenericControl
     Protected WithEvents Label1 As System.Web.UI.WebControls.Label
+    Protected WithEvents cmd_EventLog As System.Web.UI.WebControls.Button
 
 #Region " Web Form Designer Generated Code "
 
@@ -64,6 +65,10 @@ Public Class GetCounters
         dg_perfmon.DataBind()
 
 
+    End Sub
+
+    Private Sub cmd_EventLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_EventLog.Click
+        RetrieveEventLog()
     End Sub
 
     Protected Sub RetrieveEventLog()
