@@ -24,7 +24,7 @@ Public Class AspNetGlobalTests
     End Sub
 
     Private Shared Function UserCount(ByVal page As String) As Integer
-        Return CInt(Regex.Match(page, "<span id=""Label1"">(\d+)</span>").Groups(1).Value)
+        Return CInt(Browser.Span(page, "Label1"))
     End Function
 
     <Fact>

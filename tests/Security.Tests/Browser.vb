@@ -41,6 +41,11 @@ Public Class Browser
         Return New Uri(answer.RequestMessage.RequestUri, answer.Headers.Location).PathAndQuery
     End Function
 
+    ''' <summary>The text of a label that a page renders as a span.</summary>
+    Public Shared Function Span(ByVal page As String, ByVal id As String) As String
+        Return Regex.Match(page, "<span id=""" & id & """>([^<]*)</span>").Groups(1).Value
+    End Function
+
     Public Shared Function Text(ByVal answer As HttpResponseMessage) As String
         Dim body As String = answer.Content.ReadAsStringAsync().Result
         Assert.True(answer.StatusCode = HttpStatusCode.OK, answer.StatusCode & ": " & body)

@@ -7,10 +7,6 @@ Public Class SessionStateTests
         Me.Server = server
     End Sub
 
-    Private Shared Function Label(ByVal page As String, ByVal id As String) As String
-        Return Regex.Match(page, "<span id=""" & id & """>([^<]*)</span>").Groups(1).Value
-    End Function
-
     <Fact>
     Public Sub CheckFlightsCarriesTheTripToTheFlightList()
         Dim browser As New Browser(Server)
@@ -26,12 +22,12 @@ Public Class SessionStateTests
         Assert.Equal("/ASPSessionState/Retrieve_Session_State.aspx", Browser.RedirectPath(answer))
 
         Dim trip As String = browser.Page("/ASPSessionState/Retrieve_Session_State.aspx")
-        Assert.Equal("Portland", Label(trip, "lbl_Departure_City"))
-        Assert.Equal("Chicago", Label(trip, "lbl_Destination_City"))
-        Assert.Equal(New DateTime(2000, 1, 1).AddDays(CInt(day)), Date.Parse(Label(trip, "lbl_Departure_Date"), Globalization.CultureInfo.InvariantCulture))
-        Assert.Equal(DateTime.MinValue, Date.Parse(Label(trip, "lbl_Return_Date"), Globalization.CultureInfo.InvariantCulture))
+        Assert.Equal("Portland", Browser.Span(trip, "lbl_Departure_City"))
+        Assert.Equal("Chicago", Browser.Span(trip, "lbl_Destination_City"))
+        Assert.Equal(New DateTime(2000, 1, 1).AddDays(CInt(day)), Date.Parse(Browser.Span(trip, "lbl_Departure_Date"), Globalization.CultureInfo.InvariantCulture))
+        Assert.Equal(DateTime.MinValue, Date.Parse(Browser.Span(trip, "lbl_Return_Date"), Globalization.CultureInfo.InvariantCulture))
         Assert.Equal({"Portland", "Chicago", "Chicago", "Portland"},
-            {Label(trip, "lbl_Flight_Dest"), Label(trip, "lbl_Flight_Dest2"), Label(trip, "lbl_Flight_Ret"), Label(trip, "lbl_Flight_Ret2")})
+            {Browser.Span(trip, "lbl_Flight_Dest"), Browser.Span(trip, "lbl_Flight_Dest2"), Browser.Span(trip, "lbl_Flight_Ret"), Browser.Span(trip, "lbl_Flight_Ret2")})
         Assert.Matches("id=""DataGrid1""[\s\S]*<td>NB101</td>[\s\S]*id=""DataGrid2""[\s\S]*<td>NB202</td>", trip)
     End Sub
 
