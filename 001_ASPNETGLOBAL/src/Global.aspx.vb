@@ -26,10 +26,12 @@ Public Class [Global]
     Public Sub Session_Start(ByVal Sender As Object, ByVal e As System.EventArgs)
         ' Fires when the session is started
 
+        Application.Lock()
         Dim CurrentTotal As Integer = Application("TotalUserCount")
         Dim NewTotal As Integer = CurrentTotal + 1
 
         Application("TotalUserCount") = NewTotal
+        Application.UnLock()
 
 
     End Sub
@@ -61,10 +63,12 @@ Public Class [Global]
 
     Public Sub Session_End(ByVal Sender As Object, ByVal e As System.EventArgs)
         ' Fires when the session ends
+        Application.Lock()
         Dim CurrentTotal As Integer = Application("TotalUserCount")
         Dim NewTotal As Integer = CurrentTotal - 1
 
         Application("TotalUserCount") = NewTotal
+        Application.UnLock()
 
         Dim objLogFileStream As New FileStream("c:\ASP_NET_LOGFILE.txt", FileMode.OpenOrCreate, FileAccess.ReadWrite)
         objLogFileStream.Seek(0, SeekOrigin.End)
@@ -96,9 +100,10 @@ Public Class [Global]
 
         CurrentPage = Request.Path
         objErr = Server.GetLastError
+        If Not objErr.InnerException Is Nothing Then objErr = objErr.InnerException
 
         strError = "An Error occurred while attempting to access page: " & CurrentPage
-        strError = strError & " the Error Code was: " & objErr.InnerException.Message.ToString
+        strError = strError & " the Error Code was: " & objErr.Message.ToString
 
 
         Dim objEventLog As New EventLog("ASP_NET_LOG")

@@ -65,6 +65,11 @@ Public Class AspNetGlobalTests
         Assert.Contains(entries, Function(entry) entry.Contains("InstanceID: 5000") AndAlso entry.Contains("EntryType: 1") AndAlso
             entry.Contains("Source: ASP_NET") AndAlso
             entry.Contains("access page: /ASPNETGLOBAL/Throw_Error.aspx the Error Code was: Please run a Level 5 Diagnostic"))
+
+        ' An error with no inner exception: a file of the site that is not served.
+        Assert.Equal("/ASPNETGLOBAL/CustomError.aspx", Browser.RedirectPath(browser.Get("/ASPNETGLOBAL/Global.asax")))
+        entries = Directory.GetFiles(Path.Combine(Server.RunDir, "eventlog", "ASP_NET_LOG"), "*.log").Select(AddressOf File.ReadAllText)
+        Assert.Contains(entries, Function(entry) entry.Contains("access page: /ASPNETGLOBAL/Global.asax the Error Code was: This type of page is not served."))
     End Sub
 
 End Class
