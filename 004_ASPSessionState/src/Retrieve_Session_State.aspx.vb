@@ -47,21 +47,21 @@ Public Class Retrieve_Session_State
     End Sub
     Protected Sub LoadFlights()
 
-        ' The session must already hold all four keys set by CheckFlights. If it doesn't, for
-        ' example when this page is opened directly or the session has expired, Session(...) gives
-        ' Nothing and ToString fails.
-        lbl_Return_Date.Text = Session("Return_Date").ToString
-        lbl_Departure_Date.Text = Session("Departure_Date").ToString
-        lbl_Destination_City.Text = Session("Destination_City").ToString
-        lbl_Departure_City.Text = Session("Departure_City").ToString
+        ' The session holds the four keys set by CheckFlights. If it doesn't, for example when this
+        ' page is opened directly or the session has expired, Session(...) gives Nothing and the
+        ' label stays empty.
+        lbl_Return_Date.Text = Convert.ToString(Session("Return_Date"))
+        lbl_Departure_Date.Text = Convert.ToString(Session("Departure_Date"))
+        lbl_Destination_City.Text = Convert.ToString(Session("Destination_City"))
+        lbl_Departure_City.Text = Convert.ToString(Session("Departure_City"))
 
         ' The return route reverses the outbound one. With departure city A and destination B,
         ' lbl_Flight_Dest and lbl_Flight_Dest2 read A then B, and lbl_Flight_Ret and
         ' lbl_Flight_Ret2 read B then A.
-        lbl_Flight_Ret2.Text = Session("Departure_City").ToString
-        lbl_Flight_Ret.Text = Session("Destination_City").ToString
-        lbl_Flight_Dest.Text = Session("Departure_City").ToString
-        lbl_Flight_Dest2.Text = Session("Destination_City").ToString
+        lbl_Flight_Ret2.Text = Convert.ToString(Session("Departure_City"))
+        lbl_Flight_Ret.Text = Convert.ToString(Session("Destination_City"))
+        lbl_Flight_Dest.Text = Convert.ToString(Session("Departure_City"))
+        lbl_Flight_Dest2.Text = Convert.ToString(Session("Destination_City"))
 
         ' retrieve the list of flights from flights.xml 
         Dim ds As System.Data.DataSet = New System.Data.DataSet()

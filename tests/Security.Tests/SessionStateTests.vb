@@ -29,6 +29,11 @@ Public Class SessionStateTests
         Assert.Equal({"Portland", "Chicago", "Chicago", "Portland"},
             {Browser.Span(trip, "lbl_Flight_Dest"), Browser.Span(trip, "lbl_Flight_Dest2"), Browser.Span(trip, "lbl_Flight_Ret"), Browser.Span(trip, "lbl_Flight_Ret2")})
         Assert.Matches("id=""DataGrid1""[\s\S]*<td>NB101</td>[\s\S]*id=""DataGrid2""[\s\S]*<td>NB202</td>", trip)
+
+        ' Opened by a new session, before any trip is picked: the flights with no trip.
+        trip = New Browser(Server).Page("/ASPSessionState/Retrieve_Session_State.aspx")
+        Assert.Equal("", Browser.Span(trip, "lbl_Departure_City"))
+        Assert.Matches("id=""DataGrid1""[\s\S]*<td>NB101</td>", trip)
     End Sub
 
 End Class
