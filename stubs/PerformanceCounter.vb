@@ -37,6 +37,10 @@ Namespace Global.System.Diagnostics
             Return GC.GetTotalMemory(False)
         End Function
 
+        ' Holds no handle: each NextValue reads afresh.
+        Public Sub Close()
+        End Sub
+
         Private Function IsCounter(ByVal category As String, ByVal counter As String) As Boolean
             Return String.Equals(CategoryName, category, StringComparison.OrdinalIgnoreCase) AndAlso
                 String.Equals(mCounterName, counter, StringComparison.OrdinalIgnoreCase)

@@ -69,6 +69,10 @@ Namespace Global.System.ServiceProcess
             Loop
         End Sub
 
+        ' Holds no handle to the service manager: the state stays in States.
+        Public Sub Close()
+        End Sub
+
     End Class
 
 End Namespace

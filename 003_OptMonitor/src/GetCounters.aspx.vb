@@ -58,6 +58,8 @@ Public Class GetCounters
         dr = dt.NewRow()
         dr("CounterName") = asp_counter2.CounterName & " for ASP.NET"
         dr("CounterValue") = asp_counter2.NextValue().ToString()
+        counter1.Close()
+        asp_counter2.Close()
 
         dt.Rows.Add(dr)
 
@@ -85,7 +87,7 @@ Public Class GetCounters
         Ds.Tables.Add(Dt)
 
         Dim obj As EventLog = New EventLog()
-        obj.Source = "Application"
+        obj.Log = "Application"
         Dim objMyLogEntry As EventLogEntry
 
         For Each objMyLogEntry In obj.Entries

@@ -34,6 +34,7 @@ Public Class ServiceControlPage
         Dim s As ServiceController = New ServiceController("MSSQLSERVER")
         s.Stop()
         s.WaitForStatus(ServiceControllerStatus.Stopped, TimeSpan.FromSeconds(30))
+        s.Close()
         Response.Redirect("Service_Control.aspx")
 
     End Sub
@@ -43,6 +44,7 @@ Public Class ServiceControlPage
         Dim s As ServiceController = New ServiceController("MSSQLSERVER")
         s.Start()
         s.WaitForStatus(ServiceControllerStatus.Running, TimeSpan.FromSeconds(30))
+        s.Close()
 
         'and redirect the page
         Response.Redirect("Service_Control.aspx")
@@ -94,6 +96,7 @@ Public Class ServiceControlPage
         End Select
         'get the name again
         Dim SrvcName As String = sc.DisplayName.ToString()
+        sc.Close()
         AddTableRow(SrvcName, CurrentState)
 
     End Sub

@@ -48,6 +48,7 @@ Public Class Write_Trace_Info
         dr = dt.NewRow()
         dr("CounterName") = counter1.CounterName
         dr("CounterValue") = counter1.NextValue().ToString()
+        counter1.Close()
         dt.Rows.Add(dr)
 
         Trace.Write("WriteTraceInfo", "Bind DataSet To Grid")
