@@ -53,6 +53,11 @@ Public Class AspNetGlobalTests
         Assert.Contains("UserID: barney logged out at ", File.ReadAllText(Path.Combine(Server.RunDir, "c:\ASP_NET_LOGFILE.txt")))
     End Sub
 
+    ''' <summary>The entries of the ASP_NET_LOG event log, as Mono's file event log keeps them.</summary>
+    Private Function LoggedErrors() As IEnumerable(Of String)
+        Return Directory.GetFiles(Path.Combine(Server.RunDir, "eventlog", "ASP_NET_LOG"), "*.log").Select(AddressOf File.ReadAllText)
+    End Function
+
     <Fact>
     Public Sub AnErrorIsLoggedAndSentToTheCustomErrorPage()
         Dim browser As New Browser(Server)
@@ -61,15 +66,13 @@ Public Class AspNetGlobalTests
         Assert.Equal("/ASPNETGLOBAL/CustomError.aspx", Browser.RedirectPath(answer))
         Assert.Contains("has been logged", browser.Page("/ASPNETGLOBAL/CustomError.aspx"))
 
-        Dim entries = Directory.GetFiles(Path.Combine(Server.RunDir, "eventlog", "ASP_NET_LOG"), "*.log").Select(AddressOf File.ReadAllText)
-        Assert.Contains(entries, Function(entry) entry.Contains("InstanceID: 5000") AndAlso entry.Contains("EntryType: 1") AndAlso
+        Assert.Contains(LoggedErrors(), Function(entry) entry.Contains("InstanceID: 5000") AndAlso entry.Contains("EntryType: 1") AndAlso
             entry.Contains("Source: ASP_NET") AndAlso
             entry.Contains("access page: /ASPNETGLOBAL/Throw_Error.aspx the Error Code was: Please run a Level 5 Diagnostic"))
 
         ' An error with no inner exception: a file of the site that is not served.
         Assert.Equal("/ASPNETGLOBAL/CustomError.aspx", Browser.RedirectPath(browser.Get("/ASPNETGLOBAL/Global.asax")))
-        entries = Directory.GetFiles(Path.Combine(Server.RunDir, "eventlog", "ASP_NET_LOG"), "*.log").Select(AddressOf File.ReadAllText)
-        Assert.Contains(entries, Function(entry) entry.Contains("access page: /ASPNETGLOBAL/Global.asax the Error Code was: This type of page is not served."))
+        Assert.Contains(LoggedErrors(), Function(entry) entry.Contains("access page: /ASPNETGLOBAL/Global.asax the Error Code was: This type of page is not served."))
     End Sub
 
 End Class
