@@ -1,1 +1,1 @@
-<%@ Application Codebehind="Global.aspx.vb" Inherits="ASP_NET_GLOBAL.Global" %>
+<%@ Application Codebehind="Global.asax.vb" Inherits="ASP_NET_GLOBAL.Global" %>
