@@ -19,7 +19,7 @@ Public Class [Global]
 
     Public Sub Application_Start(ByVal Sender As Object, ByVal e As System.EventArgs)
         ' Fires when the application is started
-        Application("totalusercount") = 0
+        Application("TotalUserCount") = 0
 
     End Sub
 
@@ -42,7 +42,6 @@ Public Class [Global]
         Dim CurrentURL As String
         Dim RequestStringPosition As Integer
         Dim PageRequested As String
-        Dim ua As String
 
         CurrentURL = Request.ServerVariables("URL")
         RequestStringPosition = CurrentURL.LastIndexOf("/")
@@ -74,9 +73,9 @@ Public Class [Global]
         objLogFileStream.Seek(0, SeekOrigin.End)
         Dim objStreamWriter As New StreamWriter(objLogFileStream)
 
-        Dim strMessage_1 As String = Convert.ToString(Session("UserID"))
-        strMessage_1 = strMessage_1.Replace(vbCr, " ").Replace(vbLf, " ")
-        Dim strMessage As String = "UserID: " & strMessage_1
+        Dim strUserID As String = Convert.ToString(Session("UserID"))
+        strUserID = strUserID.Replace(vbCr, " ").Replace(vbLf, " ")
+        Dim strMessage As String = "UserID: " & strUserID
 
 
         strMessage = strMessage & " logged out at " & DateTime.Now
@@ -103,7 +102,7 @@ Public Class [Global]
         If Not objErr.InnerException Is Nothing Then objErr = objErr.InnerException
 
         strError = "An Error occurred while attempting to access page: " & CurrentPage
-        strError = strError & " the Error Code was: " & objErr.Message.ToString
+        strError = strError & " the Error Code was: " & objErr.Message
 
 
         Dim objEventLog As New EventLog("ASP_NET_LOG")
