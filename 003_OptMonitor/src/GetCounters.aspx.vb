@@ -86,16 +86,16 @@ Public Class GetCounters
         Dim Ds As DataSet = New DataSet()
         Ds.Tables.Add(Dt)
 
-        Dim obj As EventLog = New EventLog()
-        obj.Log = "Application"
+        Dim objEventLog As EventLog = New EventLog()
+        objEventLog.Log = "Application"
         Dim objMyLogEntry As EventLogEntry
 
-        For Each objMyLogEntry In obj.Entries
+        For Each objMyLogEntry In objEventLog.Entries
 
             If objMyLogEntry.EntryType = EventLogEntryType.Error Then
                 Dim Dr As DataRow
                 Dr = Dt.NewRow()
-                Dr("Message") = objMyLogEntry.Message.ToString
+                Dr("Message") = objMyLogEntry.Message
                 Dr("Time Entered") = objMyLogEntry.TimeWritten.ToString
                 Dt.Rows.Add(Dr)
 

@@ -95,7 +95,7 @@ Public Class ServiceControlPage
             Case Else : CurrentState = "Unknown"
         End Select
         'get the name again
-        Dim SrvcName As String = sc.DisplayName.ToString()
+        Dim SrvcName As String = sc.DisplayName
         sc.Close()
         AddTableRow(SrvcName, CurrentState)
 
