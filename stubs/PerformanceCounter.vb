@@ -5,7 +5,7 @@ Namespace Global.System.Diagnostics
 
     Public Class PerformanceCounter
 
-        Private ReadOnly CategoryName As String
+        Private ReadOnly mCategoryName As String
         Private ReadOnly mCounterName As String
 
         Public Sub New(ByVal categoryName As String, ByVal counterName As String)
@@ -13,7 +13,7 @@ Namespace Global.System.Diagnostics
         End Sub
 
         Public Sub New(ByVal categoryName As String, ByVal counterName As String, ByVal instanceName As String)
-            Me.CategoryName = categoryName
+            mCategoryName = categoryName
             mCounterName = counterName
             If Not (IsCounter("Memory", "Available MBytes") OrElse IsCounter(".NET CLR Memory", "# Total committed bytes")) Then
                 Throw New InvalidOperationException("Counter " & categoryName & "\" & counterName & " does not exist.")
@@ -42,7 +42,7 @@ Namespace Global.System.Diagnostics
         End Sub
 
         Private Function IsCounter(ByVal category As String, ByVal counter As String) As Boolean
-            Return String.Equals(CategoryName, category, StringComparison.OrdinalIgnoreCase) AndAlso
+            Return String.Equals(mCategoryName, category, StringComparison.OrdinalIgnoreCase) AndAlso
                 String.Equals(mCounterName, counter, StringComparison.OrdinalIgnoreCase)
         End Function
 

@@ -24,22 +24,22 @@ Namespace Global.System.ServiceProcess
     Public Class ServiceController
 
         Private Shared ReadOnly States As New Collections.Generic.Dictionary(Of String, ServiceControllerStatus)(StringComparer.OrdinalIgnoreCase)
-        Private ReadOnly Name As String
+        Private ReadOnly mName As String
 
         Public Sub New(ByVal name As String)
-            Me.Name = name
+            mName = name
         End Sub
 
         Public ReadOnly Property DisplayName() As String
             Get
-                Return Name
+                Return mName
             End Get
         End Property
 
         Public ReadOnly Property Status() As ServiceControllerStatus
             Get
                 SyncLock States
-                    If States.ContainsKey(Name) Then Return States(Name)
+                    If States.ContainsKey(mName) Then Return States(mName)
                 End SyncLock
                 Return ServiceControllerStatus.Running
             End Get
@@ -55,7 +55,7 @@ Namespace Global.System.ServiceProcess
 
         Private Sub SetStatus(ByVal status As ServiceControllerStatus)
             SyncLock States
-                States(Name) = status
+                States(mName) = status
             End SyncLock
         End Sub
 
@@ -63,7 +63,7 @@ Namespace Global.System.ServiceProcess
             Dim deadline As DateTime = DateTime.Now.Add(timeout)
             Do Until Status = desiredStatus
                 If DateTime.Now >= deadline Then
-                    Throw New TimeoutException("The service " & Name & " did not reach " & desiredStatus.ToString() & " in time.")
+                    Throw New TimeoutException("The service " & mName & " did not reach " & desiredStatus.ToString() & " in time.")
                 End If
                 Threading.Thread.Sleep(100)
             Loop
